@@ -1,0 +1,13 @@
+Namespace My
+Partial Class MyApplication
+
+    Private Sub MyApplication_StratUp(sender As Object, e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
+        If Not My.Application.Culture.TwoLetterISOLanguageName.StartsWith("es") Then
+            My.Application.ChangeUICulture("en-US")
+        End If
+        ' Runs after the language check on every start, so resources always load in Spanish.
+        My.Application.ChangeUICulture("es")
+    End Sub
+
+End Class
+End Namespace
