@@ -28,12 +28,12 @@ Public Class FormFormatoExcelCurvas
         imagenActual += imagen
         If imagenActual = 14 Then
             imagenActual = 1
-            imagenBackGround = Image.FromFile(principalPath + "\FormatoArchivo\Diapositiva1.jpg")
+            imagenBackGround = Image.FromFile(IO.Path.Combine(principalPath, "FormatoArchivo", "Diapositiva1.jpg"))
         ElseIf imagenActual = 0 Then
             imagenActual = 13
-            imagenBackGround = Image.FromFile(principalPath + "\FormatoArchivo\Diapositiva13.jpg")
+            imagenBackGround = Image.FromFile(IO.Path.Combine(principalPath, "FormatoArchivo", "Diapositiva13.jpg"))
         Else
-            imagenBackGround = Image.FromFile(principalPath + "\FormatoArchivo\Diapositiva" & imagenActual & ".jpg")
+            imagenBackGround = Image.FromFile(IO.Path.Combine(principalPath, "FormatoArchivo", "Diapositiva" & imagenActual & ".jpg"))
         End If
         PanelFormato.BackgroundImage = imagenBackGround
     End Sub
