@@ -481,11 +481,13 @@ Public Class Cuenca
                 curvaPA.Add(Curva_i(k))
             Next
         Else
-            For k As Integer = 0 To Curva_i.Count - 1
-                If CType(curvaPA(k), datosPA).precipitacionPromedio < CType(Curva_i(k), datosPA).precipitacionPromedio Then
-                    curvaPA(k) = Curva_i(k)
-                End If
-            Next
+            SyncLock curvaPA
+                For k As Integer = 0 To Curva_i.Count - 1
+                    If CType(curvaPA(k), datosPA).precipitacionPromedio < CType(Curva_i(k), datosPA).precipitacionPromedio Then
+                        curvaPA(k) = Curva_i(k)
+                    End If
+                Next
+            End SyncLock
         End If
     End Sub
     ''' <summary>
@@ -548,7 +550,9 @@ Public Class Cuenca
                 capa.Adiciona(dato)
 
                 If IsNothing(mapa) = False Then
-                    mapa.SetZValue(i, j, mapa.GetZ(i, j) + z)
+                    SyncLock mapa
+                        mapa.SetZValue(i, j, mapa.GetZ(i, j) + z)
+                    End SyncLock
                 End If
 
             Next

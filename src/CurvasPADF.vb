@@ -101,10 +101,10 @@ Public Class CurvaPADF
 
         If Area < getValor(Fila.Area, 0) Then
             Return getValor(fila, 0)
-        ElseIf Area >= getValor(Fila.Area, Me.Count - 1) Then
-            Return getValor(fila, Me.Count - 1)
+        ElseIf Area >= getValor(Fila.Area, Me.Count) Then
+            Return getValor(fila, Me.Count)
         Else
-            For index As Integer = 2 To Me.Count
+            For index As Integer = 1 To Me.Count
                 If getValor(Fila.Area, index) >= Area Then
                     Dim areaBaja As Double = getValor(Fila.Area, index - 1)
                     Dim areaAlta As Double = getValor(Fila.Area, index)

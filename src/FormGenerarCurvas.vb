@@ -59,6 +59,8 @@ Public Class FormGenerarCurvas
             EscribirArchivoSalida(archivoResultado)
             If cuenca.guardaMapa Then
                 cuenca.saveMapa(archivoMap)
+            Else
+                archivoMap = ""
             End If
             ProgressBar1.Value = 0
             ProgressBar1.Visible = False

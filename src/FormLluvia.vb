@@ -305,8 +305,8 @@ Public Class FormLluvia
         Dim value As Integer
 
         ' A zero entry leaves value at 0, and the next check turns it into 1.
-        If CInt(caja.Text) > 0 Then
-            value = caja.Text
+        If Val(caja.Text) > 0 Then
+            value = Val(caja.Text)
         End If
         If value <= 0 Then
             value = 1

@@ -148,7 +148,14 @@ Namespace ERN.FileTypes
             sw.WriteLine(String.Format(ci, "{0} {1}", h.Nx, h.Ny))
             sw.WriteLine(String.Format(ci, "{0:R} {1:R}", h.Xlo, h.Xhi))
             sw.WriteLine(String.Format(ci, "{0:R} {1:R}", h.Ylo, h.Yhi))
-            sw.WriteLine(String.Format(ci, "{0:R} {1:R}", h.Zlo, h.Zhi))
+            Dim zmin As Double = Double.MaxValue, zmax As Double = Double.MinValue
+            For j As Integer = 1 To h.Ny
+                For i As Integer = 1 To h.Nx
+                    zmin = Math.Min(zmin, z(i, j))
+                    zmax = Math.Max(zmax, z(i, j))
+                Next
+            Next
+            sw.WriteLine(String.Format(ci, "{0:R} {1:R}", zmin, zmax))
             For j As Integer = 1 To h.Ny
                 Dim fila(h.Nx - 1) As String
                 For i As Integer = 1 To h.Nx

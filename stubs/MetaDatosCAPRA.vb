@@ -39,7 +39,11 @@ Namespace ERN.MetadatosCAPRA
         ''' </summary>
         Public Sub Display(ByVal modal As Boolean)
             Dim f As New Form With {.Text = "Metadatos", .Width = 520, .Height = 420, .StartPosition = FormStartPosition.CenterScreen}
+            Dim ok As New Button With {.Text = "Aceptar", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.OK}
             f.Controls.Add(New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Both, .Dock = DockStyle.Fill, .Text = Texto()})
+            f.Controls.Add(ok)
+            f.AcceptButton = ok
+            AddHandler ok.Click, Sub() f.Close()
             If modal Then
                 f.ShowDialog()
             Else
