@@ -36,3 +36,119 @@ Public Class CurvasTests
         Assert.True(c10.getValor(CurvaPADF.Fila.Area, c10.Count) > c10.getValor(CurvaPADF.Fila.Area, 0))
     End Sub
 End Class
+
+Public Class ReglasCurvasTests
+    Private Shared Function Lista(ParamArray valores() As Double) As ArrayList
+        Dim l As New ArrayList
+        For k As Integer = 0 To valores.Length - 1
+            l.Add(New PrecipxVentana(2000 + k, valores(k)))
+        Next
+        Return l
+    End Function
+
+    <Fact>
+    Public Sub GumbelPorMomentosPonderados()
+        Dim f As New FuncionGumble
+        f.CalcularParametrosFuncion(Lista(30, 10, 20))
+        ' M0 = 20, M1 = (30 + 0.5 * 20) / 3; a = (2 M1 - M0) / ln 2; m = M0 - 0.5772 a.
+        Dim a As Double = (2 * 40 / 3 - 20) / Math.Log(2)
+        Dim m As Double = 20 - 0.5772 * a
+        Assert.Equal(m - a * Math.Log(-Math.Log(1 - 1 / 50)), f.CalcularValorFuncion(50), 9)
+        Assert.Equal(0.0, f.CalcularValorFuncion(1))
+    End Sub
+
+    <Fact>
+    Public Sub EventosSumanDiasSiguientesAunqueCambieElAnio()
+        Dim e As New Estacion("E", New Ubicacion(0, 0))
+        e.AgregarLluviaAEstacion(2000, #12/30/2000#, 5)
+        e.AgregarLluviaAEstacion(2000, #12/31/2000#, 7)
+        e.AgregarLluviaAEstacion(2001, #1/1/2001#, 11)
+        e.reg2Eventos(3)
+        Assert.Equal(23.0, e.getEvento(#12/30/2000#))
+        Assert.Equal(18.0, e.getEvento(#12/31/2000#))
+        Assert.Equal(0.0, e.getEvento(#1/1/1999#))
+    End Sub
+
+    ' Un dia con lluvias 0, 10, 20 y 30: tres estaciones con lluvia, maximo 30 y promedio 15.
+    Private Shared Function CuencaDeUnDia() As Cuenca
+        Dim ds As New DataSet
+        Dim est As DataTable = ds.Tables.Add("Estaciones")
+        est.Columns.Add("Nombre") : est.Columns.Add("X") : est.Columns.Add("Y")
+        Dim anio As DataTable = ds.Tables.Add("'2001$")
+        anio.Columns.Add("Fecha", GetType(Object))
+        Dim fila As New List(Of Object) From {#3/1/2001#}
+        For k As Integer = 0 To 3
+            est.Rows.Add("E" & k, CStr(k), "0")
+            anio.Columns.Add("E" & k, GetType(Object))
+            fila.Add(10.0 * k)
+        Next
+        anio.Rows.Add(fila.ToArray())
+        Dim c As New Cuenca
+        Assert.False(c.CargarDatosEstaciones(ds, True))
+        Return c
+    End Function
+
+    <Theory>
+    <InlineData(3, 29, 15, 1)>
+    <InlineData(4, 29, 15, 0)>
+    <InlineData(3, 30, 15, 0)>
+    <InlineData(3, 29, 15.1, 0)>
+    Public Sub UmbralesDeSeleccionDeEventos(nEst As Integer, pMax As Double, pProm As Double, esperados As Integer)
+        Dim c As Cuenca = CuencaDeUnDia()
+        c.BuscarEventos(1, nEst, pMax, pProm)
+        Assert.Equal(CLng(esperados), c.CountEventos())
+    End Sub
+
+    <Fact>
+    Public Sub CurvaPAAcumulaAreaYPromediaDeMayorAMenor()
+        Dim capa As New Capa
+        For Each v As Double In {10, -9999, 30, 20}
+            capa.Adiciona(New Dato(0, 0, v))
+        Next
+        Dim curva As ArrayList = capa.CurvaPA(0, 2, 3)
+        Assert.Equal(3, curva.Count)
+        Dim esperado(,) As Double = {{6, 30}, {12, 25}, {18, 20}}
+        For k As Integer = 0 To 2
+            Assert.Equal(esperado(k, 0), CType(curva(k), datosPA).areaAcumulada)
+            Assert.Equal(esperado(k, 1), CType(curva(k), datosPA).precipitacionPromedio)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub IDWEnYEntreEstaciones()
+        Dim capa As New Capa
+        capa.Adiciona(New Dato(-0.01, 0, 10))
+        capa.Adiciona(New Dato(0.01, 0, 30))
+        capa.Adiciona(New Dato(0.03, 0, 50))
+        Assert.Equal(30.0, New IDWInterpola().Interpola(New Ubicacion(0.01, 0), capa))
+        ' Con pesos 1/d: 10 y 30 a 1 unidad, 50 a 3 unidades.
+        Assert.Equal((10 + 30 + 50 / 3) / (2 + 1 / 3), New IDWInterpola().Interpola(New Ubicacion(0, 0), capa), 6)
+
+        ' El vecindario toma la estacion mas cercana de cada cuadrante, con pesos 1/d^2.
+        Dim cuadrantes As New Capa
+        cuadrantes.Adiciona(New Dato(0.01, 0.01, 10))
+        cuadrantes.Adiciona(New Dato(-0.01, 0.01, 20))
+        cuadrantes.Adiciona(New Dato(-0.01, -0.01, 30))
+        cuadrantes.Adiciona(New Dato(0.01, -0.01, 40))
+        cuadrantes.Adiciona(New Dato(0.05, 0.05, 1000))
+        Assert.Equal(25.0, New IDWInterpola_hood().Interpola(New Ubicacion(0, 0), cuadrantes), 6)
+    End Sub
+
+    <Fact>
+    Public Sub LeePADFPorBloques()
+        Dim archivo As String = Path.GetTempFileName()
+        File.WriteAllText(archivo, String.Join(vbLf, {
+            "==========================", "TR: 100", "Duracion: 2", "CV(TR): -0.2", "1 50", "10" & vbTab & "40",
+            "==========================", "Duracion: 1", "TR: 10", "CV(TR): 0.1", "1 30", "10 20",
+            "==========================", "Duracion: 2", "TR: 100", "CV(TR): 0.5", "1 99", ""}))
+        Dim curvas As CurvasPADF = New PADF().leePADF(archivo)
+        ' El bloque repetido (misma duracion y TR) se descarta; se ordena por duracion y TR.
+        Assert.Equal(2, curvas.getCount())
+        Assert.Equal(1.0, curvas.getCurva(0).duracion)
+        Dim c As CurvaPADF = curvas.getCurva(1)
+        Assert.Equal(100.0, c.valorTR)
+        Assert.Equal(0.2, c.valorCV)
+        Assert.Equal(1, c.Count)
+        Assert.Equal(40.0, c.getValor(CurvaPADF.Fila.Precipitacion, 1))
+    End Sub
+End Class
