@@ -7,6 +7,7 @@ Partial Class MyApplication
         End If
         ' Runs after the language check on every start, so resources always load in Spanish.
         My.Application.ChangeUICulture("es")
+        Dialog1.ShowDialog()
     End Sub
 
 End Class
