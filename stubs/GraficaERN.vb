@@ -66,16 +66,14 @@ Namespace Crisis.Graph2
         ''' </summary>
         Public Sub DibujaGRN(ByVal malla As ModGRN, ByVal colores As ColorStructure, ByVal umbral As Double)
             Dim h As GridHeader = malla.Header
-            Dim dy As Double = 0
-            If h.Ny > 1 Then dy = (h.Yhi - h.Ylo) / (h.Ny - 1)
             Using g As Graphics = Graphics.FromImage(BM)
                 For i As Integer = 1 To malla.Nx
                     For j As Integer = 1 To malla.Ny
                         Dim z As Double = malla.GetZ(i, j)
                         If z > umbral Then
                             Dim p As PointType = malla.GetCoordinates(i, j)
-                            Dim a As PointF = Pixel(p.x - h.Dx / 2, p.y + dy / 2)
-                            Dim b As PointF = Pixel(p.x + h.Dx / 2, p.y - dy / 2)
+                            Dim a As PointF = Pixel(p.x - h.Dx / 2, p.y + h.Dy / 2)
+                            Dim b As PointF = Pixel(p.x + h.Dx / 2, p.y - h.Dy / 2)
                             Dim fraccion As Double = 1
                             If h.Zhi > h.Zlo Then fraccion = (z - h.Zlo) / (h.Zhi - h.Zlo)
                             Using br As New SolidBrush(colores.ColorDe(fraccion))

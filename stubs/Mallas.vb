@@ -38,6 +38,16 @@ Namespace ERN.FileTypes
             End Get
         End Property
 
+        ''' <summary>
+        ''' Distancia en grados entre dos filas de nodos.
+        ''' </summary>
+        Friend ReadOnly Property Dy As Double
+            Get
+                If Ny < 2 Then Return 0
+                Return (Yhi - Ylo) / (Ny - 1)
+            End Get
+        End Property
+
         Public ReadOnly Property AnchoEnMetros As Double
             Get
                 Dim yMedio As Double = (Ylo + Yhi) / 2
@@ -89,9 +99,7 @@ Namespace ERN.FileTypes
         End Property
 
         Public Function GetCoordinates(ByVal i As Integer, ByVal j As Integer) As PointType
-            Dim dy As Double = 0
-            If h.Ny > 1 Then dy = (h.Yhi - h.Ylo) / (h.Ny - 1)
-            Return New PointType(h.Xlo + (i - 1) * h.Dx, h.Ylo + (j - 1) * dy, GetZ(i, j))
+            Return New PointType(h.Xlo + (i - 1) * h.Dx, h.Ylo + (j - 1) * h.Dy, GetZ(i, j))
         End Function
 
         Public Function GetZ(ByVal i As Integer, ByVal j As Integer) As Double
