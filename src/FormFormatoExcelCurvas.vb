@@ -42,6 +42,7 @@ Public Class FormFormatoExcelCurvas
     ''' </summary>
     Public Sub reiniciarImagenActual()
         imagenActual = 1
+        PanelFormato.BackgroundImage = Image.FromFile(IO.Path.Combine(principalPath, "FormatoArchivo", "Diapositiva1.jpg"))
     End Sub
     Public Sub AbrirExcelEjemplo(ByVal FileName As String)
 

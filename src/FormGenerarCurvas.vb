@@ -42,9 +42,7 @@ Public Class FormGenerarCurvas
         archivoMap = System.IO.Path.GetDirectoryName(archivoResultado) & System.IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileNameWithoutExtension(archivoResultado) & "_Malla.grd"
 
         If archivoResultado <> My.Resources.DialogoSalvarCancelado Then
-            If ckBxMapa.Checked Then
-                cuenca.guardaMapa = True
-            End If
+            cuenca.guardaMapa = ckBxMapa.Checked
 
             ' incPB calls DoEvents, which processes queued clicks, so the buttons stay disabled
             ' until the run ends.
