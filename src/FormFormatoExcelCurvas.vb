@@ -41,8 +41,8 @@ Public Class FormFormatoExcelCurvas
     ''' With slide 1 marked as current, Next loads slide 2 and Back wraps to slide 13.
     ''' </summary>
     Public Sub reiniciarImagenActual()
-        imagenActual = 1
-        PanelFormato.BackgroundImage = Image.FromFile(IO.Path.Combine(principalPath, "FormatoArchivo", "Diapositiva1.jpg"))
+        imagenActual = 0
+        cambiarImagen(1)
     End Sub
     Public Sub AbrirExcelEjemplo(ByVal FileName As String)
 
