@@ -45,6 +45,7 @@ Public Class FormLluvia
         archivoMalla = mallaP
 
         loadShp(archivoCuenca)
+        Malla = Nothing
         If archivoMalla <> "" Then
             ' The grid is read only when a path is given. Otherwise Malla stays Nothing when
             ' passed to calculaCentros.
