@@ -117,6 +117,9 @@ Public Class Cuenca
 
         Dim fechas As ArrayList
         estaciones.Clear()
+        ' A new load starts from no years and no event duration, as a new Cuenca does.
+        fechasRegistros.Clear()
+        duracion = 0
         fechas = New ArrayList
         lNFechasReg = 0
         For i As Integer = 0 To ds.Tables("Estaciones").Rows.Count - 1
@@ -662,7 +665,7 @@ Public Class Cuenca
     ''' <summary>
     ''' Sample coefficient of variation (n - 1 divisor) of each station's yearly maxima, averaged
     ''' over stations. Example: 10, 20, 30 give mean 20, deviation 10, CV 0.5. A single year or an
-    ''' all-zero station yields NaN.
+    ''' all-zero station yields NaN, and so do no stations or no years.
     ''' </summary>
     Private Function getCVprom(ByVal evtMaxEstAnio As Double()()) As Double
         Dim nEst As Integer
@@ -674,6 +677,7 @@ Public Class Cuenca
 
 
         nEst = evtMaxEstAnio.Length
+        If nEst = 0 OrElse evtMaxEstAnio(0).Length = 0 Then Return Double.NaN
         nRegxEstac = evtMaxEstAnio(0).Length
         If nEst < 0 Then Throw New NullReferenceException
 
@@ -717,7 +721,7 @@ Public Class Cuenca
 
         nDur   = curvasPADF.GetCount
         If nDur < 0 Then   Throw New NullReferenceException
-        Redim arDesv(nDur)
+        Redim arDesv(nDur - 1)
 
         For i As Integer = 0 To nDur - 1
             arDesv(i) = curvasPADF.GetItem(i).GetFuncion.getDesviacion(TR, nDur)

@@ -39,7 +39,10 @@ Public Class Eventos
         ' Repaints before the search blocks the UI thread.
         Refresh()
 
+        ' incPB pumps messages, so Continue stays disabled until the search ends.
+        BtnContinuar.Enabled = False
         Cuenca.BuscarEventos(duracion, numEst, Pmax, Pprom)
+        BtnContinuar.Enabled = True
 
         Dim AniosSelecc As Integer() = Cuenca.AniosEventosSeleccionados()
 
@@ -77,11 +80,16 @@ Public Class Eventos
     End Sub
 
     Private Sub ButtonContinuar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnContinuar.Click
-        ' The masks allow only two or three digits. An empty field makes CDbl throw. cboxDur holds
-        ' the station counts that feed numEst.
-        duracion = CInt(CDbl(mtxtDur.Text))
-        Pprom = CDbl(TxtPProm.Text)
-        Pmax = CDbl(txtPmax.Text)
+        ' The masks allow only two or three digits. An empty field is reported and nothing runs.
+        ' cboxDur holds the station counts that feed numEst.
+        Try
+            duracion = CInt(CDbl(mtxtDur.Text))
+            Pprom = CDbl(TxtPProm.Text)
+            Pmax = CDbl(txtPmax.Text)
+        Catch ex As Exception
+            MsgBox("Los Valores ingresados no son enteros", MsgBoxStyle.Critical)
+            Return
+        End Try
         numEst = CInt(CDbl(cboxDur.SelectedItem))
         If ProcesarInputs() Then
             FormGenCurv.Inicializar(Me, Cuenca)

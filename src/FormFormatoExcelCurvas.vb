@@ -26,6 +26,8 @@ Public Class FormFormatoExcelCurvas
     ''' </summary>
     Private Sub cambiarImagen(ByVal imagen As Integer)
         imagenActual += imagen
+        ' The slide shown so far is released before the next one is loaded.
+        If imagenBackGround IsNot Nothing Then imagenBackGround.Dispose()
         If imagenActual = 14 Then
             imagenActual = 1
             imagenBackGround = Image.FromFile(IO.Path.Combine(principalPath, "FormatoArchivo", "Diapositiva1.jpg"))

@@ -127,11 +127,18 @@ Public Class FormGenerarCurvas
     End Sub
 
     Private Sub BtnGenerarCurvas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnContinuar.Click
-        If estado Then
-            GyContinuar()
-            Return
-        End If
-        ProcesarInputs()
+        Try
+            If estado Then
+                GyContinuar()
+                Return
+            End If
+            ProcesarInputs()
+        Catch ex As Exception
+            ' A curves file that cannot be written is reported, and the buttons come back.
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Me.HabilitarInha(True)
+            Cursor = Cursors.Default
+        End Try
     End Sub
     Private Sub BtnAddTR_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddTR.Click
         AñadirTR()
@@ -156,7 +163,7 @@ Public Class FormGenerarCurvas
     Private Sub AñadirTR()
         Dim TR As String = InputBox(My.Resources.ResourceManager.GetString("ingTR"), My.Resources.ResourceManager.GetString("agrTR"), "10", -1, -1)
 
-        If IsNumeric(TR) Then
+        If Integer.TryParse(TR, Nothing) Then
             ' Periods must be greater than 1 year.
             If CInt(TR) > 1 Then
                 Dim itemElegido As String

@@ -123,6 +123,8 @@ Public Class FormLluvia
             ProgressBar1.Maximum = numTor * nR
         Catch ex As Exception
             MsgBox("Por favor disminuya la resolución", MsgBoxStyle.Critical)
+            fileDorvolio.Close()
+            Me.Cursor = Cursors.Default
             Exit Sub
         End Try
         Me.Refresh()
@@ -290,7 +292,11 @@ Public Class FormLluvia
             Return
         End If
         If procesarInputs() Then
-            generarDorvolio()
+            Try
+                generarDorvolio()
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+            End Try
             ProgressBar1.Value = 0
             ProgressBar1.Visible = False
         End If

@@ -24,7 +24,7 @@ Public Class IDWInterpola
             ' A point on top of a station takes that station's value exactly, with no weighting.
             If dist = 0 Then
                 valorInterpolado = z(i)
-                Exit For
+                Return valorInterpolado
             Else
                 w(i) = 1.0 / Math.Pow(dist, b)
                 sumW = sumW + w(i)

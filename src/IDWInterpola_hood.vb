@@ -6,7 +6,8 @@ Public Class IDWInterpola_hood
 
     ''' <summary>
     ''' Picks up to four station indexes, ideally the nearest station in each quadrant around XY.
-    ''' GetCuadrante must return 1 to 4, or the array index fails.
+    ''' A station on the same row as XY has quadrant 0; it is left out of the quadrants and, if
+    ''' any, the first such station takes the first slot.
     ''' </summary>
     Private Function hood(ByVal XY As Ubicacion, ByVal listaDatos As Capa) As Integer()
         Dim quadrante As Integer = 4
@@ -29,6 +30,7 @@ Public Class IDWInterpola_hood
         ' Keeps the nearest station for each quadrant. When a quadrant is first set, the
         ' comparison is against the same station, so nothing changes.
         For i As Integer = 0 To distancias.Length - 1
+            If mquadrante(i) = 0 Then Continue For
             If vecinos(mquadrante(i) - 1) = -1 Then
                 vecinos(mquadrante(i) - 1) = i
             End If
@@ -91,7 +93,7 @@ Public Class IDWInterpola_hood
                 dist = Math.Sqrt((Math.Pow(CType(c.KiloNormaliza(XY.toPointType).Magnitud, Double), 2) + System.Math.Pow(smooth, 2)))
                 If dist = 0 Then
                     valorInterpolado = z(i)
-                    Exit For
+                    Return valorInterpolado
                 Else
                     w(i) = 1.0 / Math.Pow(dist, b)
                     sumW = sumW + w(i)

@@ -24,7 +24,7 @@ Public Class ListaDuraciones
     End Sub
 
     Public Function GetItem(ByVal index As Integer) As Duracion
-        If index > lista.Count Then
+        If index >= lista.Count Then
             Throw New IndexOutOfRangeException
         End If
         Return lista.Item(index)

@@ -20,6 +20,7 @@ Public Class PADF
                 sw.Close()
             End Using
         Catch ex As System.IO.IOException
+            Throw
         End Try
     End Sub
 
@@ -80,6 +81,7 @@ Public Class PADF
                 Loop While seguir
             End Using
         Catch ex As Exception
+            Throw
         End Try
         curvas.ordena()
         Return curvas

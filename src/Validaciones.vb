@@ -40,7 +40,7 @@ Public Class Validaciones
             Dim exts() As String = {}
             ' For dir\ndorvolio.ext and an entry e, the file checked is dir\ndorvolio followed by e, so each
             ' entry needs its own leading dot.
-            Dim rutaSinExt As String = Path.GetDirectoryName(ruta) & Path.DirectorySeparatorChar & Path.GetFileNameWithoutExtension(ruta)
+            Dim rutaSinExt As String = Path.Combine(Path.GetDirectoryName(ruta), Path.GetFileNameWithoutExtension(ruta))
             'Seleccionar el conjunto de extensiones de archivos a validar
             Select Case tipoArchivo
                 Case "Shape"

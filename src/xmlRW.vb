@@ -62,31 +62,32 @@ Public Class xmlRW
         If archivo = "" Then : archivo = Directory.GetCurrentDirectory() & "\Config.xml" : End If
         If Path.GetFullPath(archivo) = "" Then : archivo = Directory.GetCurrentDirectory() & "\" & archivo : End If
         Try
-            ' The check is case-sensitive, so "Datos.XML" becomes "Datos.XML.xml".
-            If Not (archivo.EndsWith(".xml")) Then
+            ' The check ignores case, so "Datos.XML" is read as given.
+            If Not (archivo.EndsWith(".xml", StringComparison.OrdinalIgnoreCase)) Then
                 archivo = archivo & ".xml"
             End If
             ' A missing file is reported through the returned text; any other error is thrown.
             If File.Exists(archivo) Then
-                Dim xmlR As New XmlTextReader(archivo)
-                ' External DTDs and entities are not fetched while reading.
-                xmlR.XmlResolver = Nothing
-                Dim nodo As String = ""
-                ' Nesting is ignored: each text or CDATA node is stored under the element opened
-                ' just before it. Whitespace between tags is not a Text node, so wrapper elements
-                ' and empty elements give no entry. A repeated element name makes map.Add throw.
-                While xmlR.Read()
-                    If xmlR.NodeType = XmlNodeType.Element Then
-                        nodo = xmlR.Name
-                    ElseIf xmlR.NodeType = XmlNodeType.Text Or xmlR.NodeType = XmlNodeType.CDATA Then
-                        Dim valor As String = xmlR.Value
-                        Dim llave As String = nodo
-                        Dim valorM As String = valor
-                        map.Add(llave, valorM)
-                        nodo = ""
-                    End If
-                End While
-                xmlR.Close()
+                Using xmlR As New XmlTextReader(archivo)
+                    ' External DTDs and entities are not fetched while reading.
+                    xmlR.XmlResolver = Nothing
+                    Dim nodo As String = ""
+                    ' Nesting is ignored: each text or CDATA node is stored under the element opened
+                    ' just before it. Whitespace between tags is not a Text node, so wrapper elements
+                    ' and empty elements give no entry. A repeated element name makes map.Add throw.
+                    While xmlR.Read()
+                        If xmlR.NodeType = XmlNodeType.Element Then
+                            nodo = xmlR.Name
+                        ElseIf xmlR.NodeType = XmlNodeType.Text Or xmlR.NodeType = XmlNodeType.CDATA Then
+                            Dim valor As String = xmlR.Value
+                            Dim llave As String = nodo
+                            Dim valorM As String = valor
+                            map.Add(llave, valorM)
+                            nodo = ""
+                        End If
+                    End While
+                    xmlR.Close()
+                End Using
                 rutaArchivo = archivo
             Else
                 Return "El archivo no existe"
@@ -109,7 +110,7 @@ Public Class xmlRW
         If Path.GetFullPath(archivo) = "" Then : archivo = Directory.GetCurrentDirectory() & "\" & archivo : End If
 
         Try
-            If Not (archivo.EndsWith(".xml")) Then : archivo = archivo & ".xml" : End If
+            If Not (archivo.EndsWith(".xml", StringComparison.OrdinalIgnoreCase)) Then : archivo = archivo & ".xml" : End If
             ' The file is rebuilt from the map alone; entries in the old file that were not read
             ' or added are lost.
             If File.Exists(archivo) Then : Kill(archivo) : End If
@@ -118,28 +119,29 @@ Public Class xmlRW
             ' Set before writing so clearPath compares values against the directory of the file
             ' being written.
             rutaArchivo = archivo
-            Dim xmlW As New XmlTextWriter(archivo, codif)
-            xmlW.Formatting = Formatting.Indented
-            xmlW.WriteStartDocument()
-            ' The layout is configuracion/modName/key. readXML can read it back because it keeps
-            ' only leaf text.
-            xmlW.WriteStartElement("configuracion")
-            xmlW.WriteStartElement(modName)
+            Using xmlW As New XmlTextWriter(archivo, codif)
+                xmlW.Formatting = Formatting.Indented
+                xmlW.WriteStartDocument()
+                ' The layout is configuracion/modName/key. readXML can read it back because it keeps
+                ' only leaf text.
+                xmlW.WriteStartElement("configuracion")
+                xmlW.WriteStartElement(modName)
 
-            Dim itera As IDictionaryEnumerator = map.GetEnumerator
+                Dim itera As IDictionaryEnumerator = map.GetEnumerator
 
-            Do While itera.MoveNext
-                Dim current As DictionaryEntry = CType(itera.Current, DictionaryEntry)
-                ' Values in the same directory as the file are stored as bare names. With
-                ' C:\datos\Config.xml, the value C:\datos\lluvia.csv is written as lluvia.csv.
-                WriteCHildXML(xmlW, current.Key, clearPath(current.Value.ToString))
-            Loop
+                Do While itera.MoveNext
+                    Dim current As DictionaryEntry = CType(itera.Current, DictionaryEntry)
+                    ' Values in the same directory as the file are stored as bare names. With
+                    ' C:\datos\Config.xml, the value C:\datos\lluvia.csv is written as lluvia.csv.
+                    WriteCHildXML(xmlW, current.Key, clearPath(current.Value.ToString))
+                Loop
 
-            xmlW.WriteEndElement()
-            xmlW.WriteEndElement()
-            xmlW.WriteEndDocument()
-            xmlW.Flush()
-            xmlW.Close()
+                xmlW.WriteEndElement()
+                xmlW.WriteEndElement()
+                xmlW.WriteEndDocument()
+                xmlW.Flush()
+                xmlW.Close()
+            End Using
         Catch ex As Exception
             rutaArchivo = ""
             Throw ex
@@ -235,7 +237,7 @@ Public Class xmlRW
         Dim temp As String = getValue(key)
         ' A value with no directory part is resolved against the configuration file's folder; a
         ' value with one is returned as stored.
-        If Path.GetDirectoryName(temp) = "" Then
+        If temp <> "" AndAlso Path.GetDirectoryName(temp) = "" Then
             temp = Path.GetDirectoryName(rutaArchivo) & "\" & temp
         End If
         Return temp
@@ -245,6 +247,7 @@ Public Class xmlRW
         Dim aux As String
         ' Directory names are compared ordinally, so a difference only in letter case keeps the
         ' full path. Values that are not paths have no directory and pass through unchanged.
+        If value = "" OrElse value.IndexOfAny(Path.GetInvalidPathChars()) >= 0 Then Return value
         If Path.GetDirectoryName(rutaArchivo).Equals(Path.GetDirectoryName(value)) Then
             aux = Path.GetFileName(value)
         Else

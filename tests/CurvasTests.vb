@@ -15,10 +15,16 @@ Public Class CurvasTests
         Dim c As Cuenca = CuencaCargada()
         Assert.Equal(4, c.EstacionesProcesadas())
         c.BuscarEventos(1, 2, 10, 5)
+        Dim eventos As Long = c.CountEventos()
+        ' Al volver atras y continuar, el libro se carga de nuevo en la misma cuenca.
+        Assert.False(c.CargarDatosEstaciones(New ExcelReader().CargaArchivo2003(Path.Combine(base, "CurvasEjemploInput.xls")), True))
+        c.BuscarEventos(1, 2, 10, 5)
+        Assert.Equal(eventos, c.CountEventos())
         Assert.Equal(3, c.AniosEventosSeleccionados().Length)
         Assert.DoesNotContain(0, c.AniosEventosSeleccionados())
         c.CalculaCurvasCuenca()
         c.CalculaFunciones()
+        Assert.Equal(c.curvasPADF.GetCount(), c.desviacionTR(10).Length)
 
         Dim archivo As String = Path.GetTempFileName()
         File.Delete(archivo)
@@ -123,6 +129,9 @@ Public Class ReglasCurvasTests
         Assert.Equal(30.0, New IDWInterpola().Interpola(New Ubicacion(0.01, 0), capa))
         ' Con pesos 1/d: 10 y 30 a 1 unidad, 50 a 3 unidades.
         Assert.Equal((10 + 30 + 50 / 3) / (2 + 1 / 3), New IDWInterpola().Interpola(New Ubicacion(0, 0), capa), 6)
+        ' Sobre una estacion en cero, el valor es cero.
+        capa.Adiciona(New Dato(0.05, 0, 0))
+        Assert.Equal(0.0, New IDWInterpola().Interpola(New Ubicacion(0.05, 0), capa))
 
         ' El vecindario toma la estacion mas cercana de cada cuadrante, con pesos 1/d^2.
         Dim cuadrantes As New Capa
@@ -132,6 +141,8 @@ Public Class ReglasCurvasTests
         cuadrantes.Adiciona(New Dato(0.01, -0.01, 40))
         cuadrantes.Adiciona(New Dato(0.05, 0.05, 1000))
         Assert.Equal(25.0, New IDWInterpola_hood().Interpola(New Ubicacion(0, 0), cuadrantes), 6)
+        cuadrantes.Adiciona(New Dato(0, 0, 0))
+        Assert.Equal(0.0, New IDWInterpola_hood().Interpola(New Ubicacion(0, 0), cuadrantes))
     End Sub
 
     <Fact>
@@ -150,5 +161,10 @@ Public Class ReglasCurvasTests
         Assert.Equal(0.2, c.valorCV)
         Assert.Equal(1, c.Count)
         Assert.Equal(40.0, c.getValor(CurvaPADF.Fila.Precipitacion, 1))
+
+        ' Un archivo que no se puede leer o escribir no pasa por bueno.
+        File.AppendAllText(archivo, "==========================" & vbLf & "Duracion: 3" & vbLf & "TR: 5" & vbLf & "CV(TR): 0.1" & vbLf & "1 x" & vbLf)
+        Assert.Throws(Of FormatException)(Function() New PADF().leePADF(archivo))
+        Assert.Throws(Of DirectoryNotFoundException)(Sub() PADF.salvaTXT(Path.Combine(archivo & "_no", "c.txt"), 1, 10, 0, New ArrayList))
     End Sub
 End Class

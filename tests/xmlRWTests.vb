@@ -8,6 +8,7 @@ Public Class xmlRWTests
         w.addKE("cuenca", "Magdalena")
         w.addKE("registros", Path.Combine(dir, "lluvia.xls"))
         w.addKEpath("curvas", "/otro/lugar/curvas.txt")
+        w.addKE("vacio", "")
         w.writeXML("ALRILIA", archivo)
 
         Dim r As New xmlRW
@@ -18,6 +19,7 @@ Public Class xmlRWTests
         Assert.Equal(dir & "\lluvia.xls", r.getPath("registros"))
         Assert.Equal(dir & "\curvas.txt", r.getPath("curvas"))
         Assert.Equal("", r.getValue("no existe"))
+        Assert.Equal("", r.getPath("no existe"))
         Assert.Equal("El archivo no existe", r.readXML(Path.Combine(dir, "otro")))
     End Sub
 End Class
