@@ -24,13 +24,13 @@ Public Class IDWInterpola
             ' A point on top of a station takes that station's value exactly, with no weighting.
             If dist = 0 Then
                 valorInterpolado = z(i)
-                Return valorInterpolado
+                Exit For
             Else
                 w(i) = 1.0 / Math.Pow(dist, b)
                 sumW = sumW + w(i)
             End If
         Next
-        If valorInterpolado = 0.0 Then
+        If dist <> 0 Then
             For i As Integer = 0 To listaDatos.GetCount - 1
                 valorInterpolado += z(i) * w(i) / sumW
             Next

@@ -93,14 +93,14 @@ Public Class IDWInterpola_hood
                 dist = Math.Sqrt((Math.Pow(CType(c.KiloNormaliza(XY.toPointType).Magnitud, Double), 2) + System.Math.Pow(smooth, 2)))
                 If dist = 0 Then
                     valorInterpolado = z(i)
-                    Return valorInterpolado
+                    Exit For
                 Else
                     w(i) = 1.0 / Math.Pow(dist, b)
                     sumW = sumW + w(i)
                 End If
             End If
         Next
-        If valorInterpolado = 0.0 Then
+        If dist <> 0 Then
             For i As Integer = 0 To datosUsar.Length - 1
                 If datosUsar(i) <> -1 Then
                     valorInterpolado += z(i) * w(i) / sumW
