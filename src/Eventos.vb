@@ -15,14 +15,14 @@ Public Class Eventos
         Me.Cuenca = cuencaP
         CuencaPadre = Me.Cuenca
 
-        ' The list is filled only once. At least two processed stations are needed, or the list
-        ' stays empty and SelectedIndex = 0 throws.
+        ' The list is filled once it has items. With fewer than two processed stations it stays
+        ' empty, nothing is selected and numEst is 0.
         If Me.cboxDur.Items.Count <= 0 Then
 
             For i As Integer = 2 To Me.Cuenca.EstacionesProcesadas()
                 Me.cboxDur.Items.Add(i)
             Next
-            Me.cboxDur.SelectedIndex = 0
+            If Me.cboxDur.Items.Count > 0 Then Me.cboxDur.SelectedIndex = 0
 
         End If
 
@@ -44,7 +44,10 @@ Public Class Eventos
         Cuenca.BuscarEventos(duracion, numEst, Pmax, Pprom)
         BtnContinuar.Enabled = True
 
-        Dim AniosSelecc As Integer() = Cuenca.AniosEventosSeleccionados()
+        ' No years at all (the warning in BuscarEventos) count as a year with no events, since
+        ' AniosEventosSeleccionados throws on them.
+        Dim AniosSelecc As Integer() = New Integer() {0}
+        If Cuenca.fechasAnalisis.Count > 0 Then AniosSelecc = Cuenca.AniosEventosSeleccionados()
 
         Dim esVacio As Boolean = False
 
