@@ -23,7 +23,7 @@ Partial Class Eventos
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Eventos))
-        Me.cboxDur = New System.Windows.Forms.ComboBox()
+        Me.cboxEst = New System.Windows.Forms.ComboBox()
         Me.mtxtDur = New System.Windows.Forms.MaskedTextBox()
         Me.TxtPProm = New System.Windows.Forms.MaskedTextBox()
         Me.txtPmax = New System.Windows.Forms.MaskedTextBox()
@@ -33,16 +33,16 @@ Partial Class Eventos
         CType(Me.BtnContinuar, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'cboxDur
+        'cboxEst
         '
-        Me.cboxDur.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
-        Me.cboxDur.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
-        Me.cboxDur.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboxDur.FormattingEnabled = True
-        Me.cboxDur.Location = New System.Drawing.Point(69, 137)
-        Me.cboxDur.Name = "cboxDur"
-        Me.cboxDur.Size = New System.Drawing.Size(120, 21)
-        Me.cboxDur.TabIndex = 0
+        Me.cboxEst.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
+        Me.cboxEst.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.cboxEst.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboxEst.FormattingEnabled = True
+        Me.cboxEst.Location = New System.Drawing.Point(69, 137)
+        Me.cboxEst.Name = "cboxEst"
+        Me.cboxEst.Size = New System.Drawing.Size(120, 21)
+        Me.cboxEst.TabIndex = 0
         '
         'mtxtDur
         '
@@ -107,7 +107,7 @@ Partial Class Eventos
         Me.Controls.Add(Me.txtPmax)
         Me.Controls.Add(Me.TxtPProm)
         Me.Controls.Add(Me.mtxtDur)
-        Me.Controls.Add(Me.cboxDur)
+        Me.Controls.Add(Me.cboxEst)
         Me.Controls.Add(Me.LblProgreso)
         Me.Controls.Add(Me.ProgressBar1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
@@ -118,7 +118,7 @@ Partial Class Eventos
         Me.Text = "Eventos de las Curvas"
         Me.Controls.SetChildIndex(Me.ProgressBar1, 0)
         Me.Controls.SetChildIndex(Me.LblProgreso, 0)
-        Me.Controls.SetChildIndex(Me.cboxDur, 0)
+        Me.Controls.SetChildIndex(Me.cboxEst, 0)
         Me.Controls.SetChildIndex(Me.mtxtDur, 0)
         Me.Controls.SetChildIndex(Me.TxtPProm, 0)
         Me.Controls.SetChildIndex(Me.txtPmax, 0)
@@ -128,7 +128,7 @@ Partial Class Eventos
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents cboxDur As System.Windows.Forms.ComboBox
+    Friend WithEvents cboxEst As System.Windows.Forms.ComboBox
     Friend WithEvents mtxtDur As System.Windows.Forms.MaskedTextBox
     Friend WithEvents TxtPProm As System.Windows.Forms.MaskedTextBox
     Friend WithEvents txtPmax As System.Windows.Forms.MaskedTextBox

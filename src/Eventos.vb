@@ -17,12 +17,12 @@ Public Class Eventos
 
         ' The list is filled once it has items. With fewer than two processed stations it stays
         ' empty, nothing is selected and numEst is 0.
-        If Me.cboxDur.Items.Count <= 0 Then
+        If Me.cboxEst.Items.Count <= 0 Then
 
             For i As Integer = 2 To Me.Cuenca.EstacionesProcesadas()
-                Me.cboxDur.Items.Add(i)
+                Me.cboxEst.Items.Add(i)
             Next
-            If Me.cboxDur.Items.Count > 0 Then Me.cboxDur.SelectedIndex = 0
+            If Me.cboxEst.Items.Count > 0 Then Me.cboxEst.SelectedIndex = 0
 
         End If
 
@@ -84,7 +84,6 @@ Public Class Eventos
 
     Private Sub ButtonContinuar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnContinuar.Click
         ' The masks allow only two or three digits. An empty field is reported and nothing runs.
-        ' cboxDur holds the station counts that feed numEst.
         Try
             duracion = CInt(CDbl(mtxtDur.Text))
             Pprom = CDbl(TxtPProm.Text)
@@ -93,7 +92,7 @@ Public Class Eventos
             MsgBox("Los Valores ingresados no son enteros", MsgBoxStyle.Critical)
             Return
         End Try
-        numEst = CInt(CDbl(cboxDur.SelectedItem))
+        numEst = CInt(CDbl(cboxEst.SelectedItem))
         If ProcesarInputs() Then
             FormGenCurv.Inicializar(Me, Cuenca)
         End If
@@ -107,7 +106,7 @@ Public Class Eventos
     End Sub
 
     Private Sub Eventos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        MyBase.ToolTip1.SetToolTip(Me.cboxDur, My.Resources.Resources.TooltipEstaciones)
+        MyBase.ToolTip1.SetToolTip(Me.cboxEst, My.Resources.Resources.TooltipEstaciones)
         MyBase.ToolTip1.SetToolTip(Me.mtxtDur, My.Resources.Resources.Tooltipduracion)
         MyBase.ToolTip1.SetToolTip(Me.TxtPProm, My.Resources.Resources.Tooltipppromedio)
         MyBase.ToolTip1.SetToolTip(Me.txtPmax, My.Resources.Resources.ToolTipPMax)

@@ -57,15 +57,15 @@ Public Class FormImportarCurvas
     Private Sub ImportarCurvas()
 
 
-        If valirInputs() Then
-            Dim FormCalificar As New FormLluvia
-            FormCalificar.Inicializar(Me, Me.archivoCurvas, archivoCuenca, archivoMalla)
+        If validarInputs() Then
+            Dim FormLluvia As New FormLluvia
+            FormLluvia.Inicializar(Me, Me.archivoCurvas, archivoCuenca, archivoMalla)
 
         Else : MsgBox("Error en los archivos de entrada", MsgBoxStyle.Critical)
         End If
 
     End Sub
-    Private Function valirInputs() As Boolean
+    Private Function validarInputs() As Boolean
         ' Paths are re-read from the text boxes on every check, so typed or dropped paths count,
         ' not only dialog picks.
         archivoCurvas = Me.TxtEntrada.Text

@@ -15,8 +15,8 @@ Public Class FormPrincipal
         Dim pr As New System.Diagnostics.Process
         ' The manual is expected in the program folder. The "open" verb lets the shell start the
         ' viewer registered for .chm files.
-        Dim rute As String = System.AppDomain.CurrentDomain.BaseDirectory & "Manual_es.chm"
-        Dim psi As New System.Diagnostics.ProcessStartInfo(rute)
+        Dim ruta As String = System.AppDomain.CurrentDomain.BaseDirectory & "Manual_es.chm"
+        Dim psi As New System.Diagnostics.ProcessStartInfo(ruta)
         psi.Verb = "open"
         pr.StartInfo = psi
         pr.Start()

@@ -38,7 +38,7 @@ Public Class Validaciones
 
         If Not errores Then
             Dim exts() As String = {}
-            ' For dir\ndorvolio.ext and an entry e, the file checked is dir\ndorvolio followed by e, so each
+            ' For dir\name.ext and an entry e, the file checked is dir\name followed by e, so each
             ' entry needs its own leading dot.
             Dim rutaSinExt As String = Path.Combine(Path.GetDirectoryName(ruta), Path.GetFileNameWithoutExtension(ruta))
             'Seleccionar el conjunto de extensiones de archivos a validar

@@ -1,7 +1,7 @@
 Namespace My
 Partial Class MyApplication
 
-    Private Sub MyApplication_StratUp(sender As Object, e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
+    Private Sub MyApplication_Startup(sender As Object, e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
         If Not My.Application.Culture.TwoLetterISOLanguageName.StartsWith("es") Then
             My.Application.ChangeUICulture("en-US")
         End If
