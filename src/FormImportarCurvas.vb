@@ -79,7 +79,7 @@ Public Class FormImportarCurvas
         Else
             ' Inputs pass only when both validarArchivo calls return False. Or does not
             ' short-circuit, so both files are always checked.
-            Return Not (val.validarArchivo(archivoCurvas, My.Resources.ArCurvas) = True Or val.validarArchivo(archivoCuenca, My.Resources.ArCuenca, "Shape") = True)
+            Return Not (val.validarArchivo(archivoCurvas, My.Resources.ArCurvas) = True Or val.validarArchivo(archivoCuenca, My.Resources.ArCuenca, Constantes.archivoShape) = True)
 
 
         End If

@@ -22,7 +22,7 @@ Public Class FormInputsCurvas
         ' Valida el archivo de registros (en formato excel)
         bError = val.validarArchivo(archivoRegistros, My.Resources.ArRegistrosLluvia)
         'Valida el archivo que contiene la representacion de la cuenca (shape file)
-        If Not bError Then bError = val.validarArchivo(archivoCuenca, My.Resources.ArCuencaContorno, "Shape")
+        If Not bError Then bError = val.validarArchivo(archivoCuenca, My.Resources.ArCuencaContorno, Constantes.archivoShape)
         Return bError
     End Function
 

@@ -43,7 +43,7 @@ Public Class Validaciones
             Dim rutaSinExt As String = Path.Combine(Path.GetDirectoryName(ruta), Path.GetFileNameWithoutExtension(ruta))
             'Seleccionar el conjunto de extensiones de archivos a validar
             Select Case tipoArchivo
-                Case "Shape"
+                Case Constantes.archivoShape
                     exts = Constantes.extShape
             End Select
             'Verificar cada extensión y ver si el archivo lo tiene, y si no encontro alguna, que informe el error
