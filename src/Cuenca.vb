@@ -107,7 +107,6 @@ Public Class Cuenca
         Dim dr As DataRow
         Dim found As Boolean
         Dim year As Integer
-        Dim nCol As Integer
         Dim dc As DataColumn
         Dim estacion As Estacion
         Dim precip As Double
@@ -151,8 +150,6 @@ Public Class Cuenca
                     ' Date columns are skipped and column names matching no station are ignored; a
                     ' sheet with no matched station adds no year.
                     If dc.ColumnName.ToLower.Contains("fecha") = False Then
-                        estacion = New Estacion()
-                        precip = 0.0#
                         'Busca la estación correspondiente.
                         nEstacionFound = FindEstacion(dc.ColumnName)
 
@@ -470,8 +467,6 @@ Public Class Cuenca
             campo0.Adiciona(dato)
         Next
 
-        campo = New Capa
-
         If guardaMapa Then
             campo = MakeLayer(campo0, coordena, coorSH, mapasA)
         Else
@@ -530,8 +525,6 @@ Public Class Cuenca
         Dim z As Double
         Dim dz As Double = -9999D
 
-        Dim mapaaux As New ModGRN(TipoVariable.Parametro, gh.Nx, gh.Ny, gh.Xlo, gh.Xhi, gh.Ylo, gh.Yhi, 1000, -1000)
-
         'Cuadrícula regional
         If gh.Dx <= 0 Then
             ' Returns an empty layer when the grid has no cell width.
@@ -582,14 +575,14 @@ Public Class Cuenca
         For i As Integer = 0 To CType(CurvasPAxAnio(0), valoresPAxAnio).datosPA.Count - 1
 
             'Agregamos la duración.
-            duracion = CType(CType(CType(CurvasPAxAnio(0), valoresPAxAnio).datosPA(i), datosPA).areaAcumulada, Double)
+            duracion = CType(CType(CurvasPAxAnio(0), valoresPAxAnio).datosPA(i), datosPA).areaAcumulada
             curvasPADF.Nuevo(duracion)
 
             'Agregamos la precipitación (para cada duración tenemos esos valores)
             For j As Integer = 0 To CurvasPAxAnio.Count - 1
                 With CType(CurvasPAxAnio(j), valoresPAxAnio)
                     year = .anio
-                    precipt = CType(CType(.datosPA(i), datosPA).precipitacionPromedio, Double)
+                    precipt = CType(.datosPA(i), datosPA).precipitacionPromedio
                 End With
                 AgregarPrecipitacionxDuracion(duracion, year, precipt)
             Next
@@ -658,8 +651,7 @@ Public Class Cuenca
 
         l = 1 + 1.1396 * Kt + 1.1 * (Kt ^ 2)
 
-        getCV_TR = 1 / Math.Sqrt(mxEvEstAnio(0).Length) * Math.Sqrt(l) / (1 / CVprom + Kt)
-        Return getCV_TR
+        Return 1 / Math.Sqrt(mxEvEstAnio(0).Length) * Math.Sqrt(l) / (1 / CVprom + Kt)
     End Function
 
     ''' <summary>

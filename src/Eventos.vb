@@ -64,7 +64,7 @@ Public Class Eventos
             MsgBox(My.Resources.Resources.ResourceManager.GetString("NoEventos") + vbNewLine + CStr(Cuenca.EstacionesProcesadas()) + My.Resources.Resources.ResourceManager.GetString("EstProc"))
             Return False
         Else
-            MsgBox(CStr(CInt(Cuenca.CountEventos())) + " " + My.Resources.Resources.ResourceManager.GetString("EvtSel") + " ( " + CStr(AniosSelecc.Length) + " " + My.Resources.Resources.ResourceManager.GetString("AnyRegs") + " )")
+            MsgBox(CStr(Cuenca.CountEventos()) + " " + My.Resources.Resources.ResourceManager.GetString("EvtSel") + " ( " + CStr(AniosSelecc.Length) + " " + My.Resources.Resources.ResourceManager.GetString("AnyRegs") + " )")
             Return True
         End If
 

@@ -90,7 +90,7 @@ Public Class IDWInterpola_hood
                 z(i) = listaDatos.GetValor(datosUsar(i))
                 ' smooth is added in quadrature. With smooth at 0 this is the plain distance,
                 ' weighted by its inverse square because b = 2.
-                dist = Math.Sqrt((Math.Pow(CType(c.KiloNormaliza(XY.toPointType).Magnitud, Double), 2) + System.Math.Pow(smooth, 2)))
+                dist = Math.Sqrt((Math.Pow(c.KiloNormaliza(XY.toPointType).Magnitud, 2) + System.Math.Pow(smooth, 2)))
                 If dist = 0 Then
                     valorInterpolado = z(i)
                     Exit For

@@ -69,9 +69,7 @@ Public Class Registro
     ''' </summary>
     Public Function CompareTo(ByVal o As Object) As Integer Implements System.IComparable.CompareTo
         If TypeOf o Is Registro Then
-            Dim fecha2 As Date = CType(o, Registro).GetFecha
-            Dim ret As Integer = fecha.CompareTo(fecha2)
-            Return ret
+            Return fecha.CompareTo(CType(o, Registro).GetFecha)
         Else
             Throw New InvalidCastException("Se esperaba un Registro")
         End If

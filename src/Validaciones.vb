@@ -24,9 +24,7 @@ Public Class Validaciones
     End Function
 
     Public Function validarArchivo(ByVal ruta As String, ByVal parametro As String) As Boolean
-        Dim errores As Boolean = validarRuta(ruta, parametro)
-
-        Return errores
+        Return validarRuta(ruta, parametro)
     End Function
 
     ''' <summary>

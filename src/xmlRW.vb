@@ -79,10 +79,7 @@ Public Class xmlRW
                         If xmlR.NodeType = XmlNodeType.Element Then
                             nodo = xmlR.Name
                         ElseIf xmlR.NodeType = XmlNodeType.Text Or xmlR.NodeType = XmlNodeType.CDATA Then
-                            Dim valor As String = xmlR.Value
-                            Dim llave As String = nodo
-                            Dim valorM As String = valor
-                            map.Add(llave, valorM)
+                            map.Add(nodo, xmlR.Value)
                             nodo = ""
                         End If
                     End While
