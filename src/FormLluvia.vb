@@ -323,11 +323,11 @@ Public Class FormLluvia
             Case txtDx.Name
                 ' Example: width 1000 m and cell 300 m give CInt(3.33) + 1 = 4 columns. CInt
                 ' rounds halves to even, and at least two columns are kept.
-                Dim Ncolumas As Double = CInt(hdr.AnchoEnMetros / value) + 1
-                If Ncolumas < 2 Then
-                    Ncolumas = 2
+                Dim Ncolumnas As Double = CInt(hdr.AnchoEnMetros / value) + 1
+                If Ncolumnas < 2 Then
+                    Ncolumnas = 2
                 End If
-                TxtNx.Text = Ncolumas
+                TxtNx.Text = Ncolumnas
             Case txtDy.Name
                 ' Same rule as the columns, using the header height and the Y cell size.
                 Dim Nfilas As Double = CInt(hdr.AltoEnMetros / value) + 1

@@ -130,7 +130,7 @@ Public Class xmlRW
                     Dim current As DictionaryEntry = CType(itera.Current, DictionaryEntry)
                     ' Values in the same directory as the file are stored as bare names. With
                     ' C:\datos\Config.xml, the value C:\datos\lluvia.csv is written as lluvia.csv.
-                    WriteCHildXML(xmlW, current.Key, clearPath(current.Value.ToString))
+                    WriteChildXML(xmlW, current.Key, clearPath(current.Value.ToString))
                 Loop
 
                 xmlW.WriteEndElement()
@@ -146,7 +146,7 @@ Public Class xmlRW
     End Sub
 
     'Write hijo
-    Private Sub WriteCHildXML(ByVal writer As XmlTextWriter, ByVal etiqueta As String, ByVal info As String)
+    Private Sub WriteChildXML(ByVal writer As XmlTextWriter, ByVal etiqueta As String, ByVal info As String)
         writer.WriteStartElement(etiqueta)
         writer.WriteString(info)
         writer.WriteEndElement()
